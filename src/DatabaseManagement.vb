@@ -40,6 +40,11 @@ Public Class DatabaseManagement
     End Sub
 
     Private Function CurrentConnectionString() As String
+        ' A server named in the settings is reached with the database, user and password set
+        ' beside it; with no server, the database file beside the program is attached to LocalDB.
+        If My.Settings.DatabaseServer <> String.Empty Then
+            Return REMOTE_STRING_CONNECTION_2.Replace("<SERVER>", My.Settings.DatabaseServer).Replace("<DATABASE>", My.Settings.DatabaseName).Replace("<USER>", My.Settings.DatabaseUser).Replace("<PASSWORD>", My.Settings.DatabasePassword)
+        End If
         Dim Path As String = My.Application.Info.DirectoryPath & "\IXDEZO_DB.mdf"
         ' The path is wrapped in double quotes so that a folder name containing spaces stays
         ' inside the AttachDbFilename value.
