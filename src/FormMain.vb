@@ -273,6 +273,10 @@ Public Class FormMain
                 Me.Validate()
                 TransactionsBindingSource.EndEdit()
                 LostTransactionsBindingSource.EndEdit()
+                ' Mono's BindingSource.AddNew leaves the position where it was, so its EndEdit
+                ' does not commit the new rows: they are committed here.
+                newRow.EndEdit()
+                newLost.EndEdit()
                 nLost += 1
             Next
             Dim timestamp As Date = Nothing
@@ -301,6 +305,7 @@ Public Class FormMain
             newDownload("S/N") = serialNumber
             Me.Validate()
             TransactionsBindingSource.EndEdit()
+            newDownload.EndEdit()
             nPrevious = nFiscal
             Dim completed As Decimal = 100 / nTotalTransaction * nLost
             UpdatePercentControls(completed)

@@ -8,6 +8,9 @@ Public Class SerialConnection
     Dim serialPort As New System.IO.Ports.SerialPort()
     Dim port As String
     Dim endChar As Char
+    Dim receiveThread As Thread
+    ' Mono never raises SerialPort.DataReceived and has no ReceivedBytesThreshold setter.
+    Shared ReadOnly onMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
     '--- Eventi Generati ---
     Public Event DataReceived(ByVal comPort As String, ByVal data As String)
     Public Event ConnectionChange(ByVal comPort As String, ByVal connection As Integer)
@@ -49,7 +52,7 @@ Public Class SerialConnection
             ' Char's Nothing is Chr(0), so an unset end marker becomes Chr(4) at each connect.
             If endChar = Nothing Then endChar = Chr(4)
             serialPort.PortName = port
-            serialPort.ReceivedBytesThreshold = 1
+            If Not onMono Then serialPort.ReceivedBytesThreshold = 1
             serialPort.Encoding = System.Text.Encoding.Default
 
             ' Removing the handlers before adding them keeps repeated connects from attaching a
@@ -60,6 +63,12 @@ Public Class SerialConnection
             AddHandler serialPort.ErrorReceived, AddressOf SerialPort_ErrorReceived
 
             serialPort.Open()
+            ' Under Mono one background thread polls the port for the life of this object and
+            ' hands what arrives to the same handler as the event would.
+            If receiveThread Is Nothing AndAlso onMono Then
+                receiveThread = New Thread(AddressOf PollReceived) With {.IsBackground = True}
+                receiveThread.Start()
+            End If
 
             RaiseEvent ConnectionChange(port, CONNECTED)
         Catch ex As Exception
@@ -241,6 +250,20 @@ Public Class SerialConnection
             If d.Length > 0 Then RaiseEvent DataReceived(port, d)
         Catch
         End Try
+    End Sub
+
+    Private Sub PollReceived()
+        Do
+            Try
+                If serialPort.IsOpen AndAlso serialPort.BytesToRead > 0 Then
+                    SerialPort_DataReceived(serialPort, Nothing)
+                Else
+                    Thread.Sleep(10)
+                End If
+            Catch
+                Thread.Sleep(10)
+            End Try
+        Loop
     End Sub
 
     Private Sub SerialPort_ErrorReceived(ByVal sender As System.Object, _

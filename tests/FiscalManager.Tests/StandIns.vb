@@ -29,13 +29,25 @@ Module StandIns
         Dim memory = Path.GetTempFileName()
         File.WriteAllLines(memory, weighings)
         Dim scale = Process.Start(New ProcessStartInfo("socat", "pty,link=/dev/ttyACM0,raw,echo=0 EXEC:""dotnet " &
-            Path.Combine(root, "stubs/Scale/bin/Release/net10.0/Scale.dll") & " " & memory & " " & options & """") With {.UseShellExecute = False})
+            Path.Combine(root, "stubs/Scale/bin/Release/net10.0/Scale.dll") & " " & (memory & " " & options).Trim() & """") With {.UseShellExecute = False})
         WaitUntil(Function() File.Exists("/dev/ttyACM0"), 10)
         Return scale
     End Function
 
+    ''' <summary>Closes what a test leaves open: FormMain closes its port and opens the list.</summary>
+    Sub CloseForms()
+        For Each form In Application.OpenForms.OfType(Of FormMain).ToList()
+            form.Close()
+        Next
+        For Each form In Application.OpenForms.Cast(Of Form).ToList()
+            form.Dispose()
+        Next
+    End Sub
+
     Sub StopScale(scale As Process)
-        scale.Kill()
+        CloseForms()
+        ' socat removes the link when it is asked to end, not when it is killed.
+        Process.Start("kill", scale.Id.ToString()).WaitForExit()
         scale.WaitForExit()
         WaitUntil(Function() Not File.Exists("/dev/ttyACM0"), 10)
     End Sub
