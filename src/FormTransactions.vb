@@ -26,6 +26,8 @@ Public Class FormTransactions
                     My.Settings.WindowSize = Me.Size
                 End If
             End If
+            ' Mono's application framework never raises Shutdown, where My.Settings saves on exit.
+            My.Settings.Save()
         End If
     End Sub
     Private Sub FormTransactions_Load(sender As Object, e As EventArgs) Handles MyBase.Load

@@ -245,6 +245,20 @@ Public Class ReportManagement
             openDialog.Height = devices.WorkingArea.Height - 50
         End If
 
+        ' Mono's preview gives its print button (tag 0 of its ToolBar) no action and keeps its own
+        ' controller on the document, so there the button prints here through the printer's
+        ' controller; .NET's preview has a ToolStrip and prints by itself.
+        For Each bar As ToolBar In openDialog.Controls.OfType(Of ToolBar)()
+            AddHandler bar.ButtonClick,
+                Sub(s, e)
+                    If Not Equals(e.Button.Tag, 0) Then Exit Sub
+                    Dim previewController As PrintController = document.PrintController
+                    document.PrintController = New StandardPrintController
+                    document.Print()
+                    document.PrintController = previewController
+                End Sub
+        Next
+
         Try
             openDialog.ShowDialog()
         Catch ex As Exception
