@@ -93,6 +93,20 @@ Public Class FormMainTests
     End Sub
 
     <Fact>
+    Public Sub AScaleWithNoWeighingsEndsTheSearch()
+        NewDatabase()
+        Dim scale = StartScale("")
+        Try
+            Dim statuses As New List(Of String)
+            Dim form = FindScale(statuses)
+            Assert.True(form.IsDisposed)
+            Assert.Contains(statuses, Function(text) text.StartsWith("Nessuna pesata disponibile"))
+        Finally
+            StopScale(scale)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AScaleWithoutFiscalMemoryIsPassedOver()
         NewDatabase()
         Dim scale = StartScale("--no-fiscal", Memory)

@@ -114,6 +114,8 @@ Public Class FormTransactionsTests
         Try
             Dim title As String = Nothing
             Dim pages As New List(Of Integer)
+            Dim pdfs = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+            Dim printed = If(Directory.Exists(pdfs), Directory.GetFiles(pdfs, "*.pdf").Length, 0)
             Answering(
                 Sub(form)
                     Dim preview = TryCast(form, PrintPreviewDialog)
@@ -126,8 +128,12 @@ Public Class FormTransactionsTests
                         document.Print()
                         pages.Add(pageImages.GetPreviewPageInfo().Length)
                     Next
+                    ' The preview's print button prints on the default printer, a queue writing PDF.
+                    Dim bar = preview.Controls.OfType(Of ToolBar)().Single()
+                    GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(bar, {New ToolBarButtonClickEventArgs(bar.Buttons.Cast(Of ToolBarButton).First(Function(b) Equals(b.Tag, 0)))})
                     preview.Close()
                 End Sub, AddressOf list.BtnPrint.PerformClick, Function() pages.Count = 2, 30)
+            WaitUntil(Function() Directory.Exists(pdfs) AndAlso Directory.GetFiles(pdfs, "*.pdf").Length > printed, 60)
             Assert.Equal("Ixdezo Fiscal Manager - Pesate dal 01_01_2000 al " & Now.ToString("dd_MM_yyyy") & " (S_N_ P1)", title)
             Assert.InRange(pages(0), 2, 10)
             Assert.Equal(pages(0), pages(1))
