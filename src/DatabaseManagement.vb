@@ -96,8 +96,13 @@ Public Class DatabaseManagement
                                     DBDictionary(Table.TableName)(2).Add("DATETIME")
                                     DBDictionary(Table.TableName)(3).Add("")
 
+                                Case VAR_DECIMAL.ToString()
+                                    DBDictionary(Table.TableName)(2).Add("DECIMAL")
+                                    DBDictionary(Table.TableName)(3).Add("")
+
                                 ' Every data type not listed above becomes NVARCHAR. A length is
-                                ' added only when the model sets MaxLength above 0.
+                                ' added only when the model sets MaxLength above 0; without one
+                                ' the statement below asks for NVARCHAR(MAX).
                                 Case Else
                                     DBDictionary(Table.TableName)(2).Add("NVARCHAR")
 
@@ -198,6 +203,8 @@ Public Class DatabaseManagement
                             Command.CommandText = "ALTER TABLE [" & SelectedTable & "] " & Item.Value(0)(i) & " [" & Item.Value(1)(i) & "] " & Item.Value(2)(i) & " "
                             If Item.Value(3)(i) <> String.Empty Then
                                 Command.CommandText &= "(" & Item.Value(3)(i) & ") "
+                            ElseIf Item.Value(2)(i) = "NVARCHAR" Then
+                                Command.CommandText &= "(MAX) "
                             End If
                             Command.CommandText &= Item.Value(4)(i)
 
@@ -248,12 +255,17 @@ Public Class DatabaseManagement
                                 Case DbType.DateTime.ToString()
                                     Sql_String &= " DATETIME"
 
+                                Case DbType.Decimal.ToString()
+                                    Sql_String &= " DECIMAL"
+
                                 Case Else
                                     Sql_String &= " NVARCHAR"
 
                                     Dim MaxLength As Integer = Column.MaxLength
                                     If MaxLength > 0 Then
                                         Sql_String &= "(" & MaxLength.ToString() & ")"
+                                    Else
+                                        Sql_String &= "(MAX)"
                                     End If
                             End Select
 
