@@ -78,7 +78,7 @@ Public Class FormMain
     End Sub
 
     Private Sub Receiving(com As String, data As String)
-        If com = port(indexPort) Then Me.BeginInvoke(New ReceivingDelegate(AddressOf Com_DataReceived), data)
+        If port.IndexOf(com) = indexPort Then Me.BeginInvoke(New ReceivingDelegate(AddressOf Com_DataReceived), data)
     End Sub
 
     Private Sub Com_DataReceived(data As String)
@@ -119,7 +119,7 @@ Public Class FormMain
     End Sub
 
     Private Sub StatusChanging(com As String, connection As Integer)
-        If com = port(indexPort) Then Me.BeginInvoke(New StatusChangingDelegate(AddressOf Com_StatusChange), connection)
+        If port.IndexOf(com) = indexPort Then Me.BeginInvoke(New StatusChangingDelegate(AddressOf Com_StatusChange), connection)
     End Sub
 
     Private Sub Com_StatusChange(connection As Integer)

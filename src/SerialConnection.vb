@@ -234,21 +234,25 @@ Public Class SerialConnection
     Private Sub SerialPort_DataReceived(ByVal sender As System.Object, _
                                         ByVal e As System.IO.Ports.SerialDataReceivedEventArgs)
         Try
-            Dim d As String = String.Empty
+            ' One event may find several messages buffered: each is passed on before returning.
+            Do
+                Dim d As String = String.Empty
 
-            If endChar <> Nothing Then
-                ' ReadTo strips the marker and waits until it arrives, so the marker is added back
-                ' for listeners.
-                d = serialPort.ReadTo(endChar)
-                If d.Length > 0 Then d = d & endChar
-            Else
-                ' An end marker of Chr(0), set after connecting, switches to passing on whatever
-                ' bytes are buffered.
-                d = serialPort.ReadExisting
-            End If
+                If endChar <> Nothing Then
+                    ' ReadTo strips the marker and waits until it arrives, so the marker is added back
+                    ' for listeners.
+                    d = serialPort.ReadTo(endChar)
+                    If d.Length > 0 Then d = d & endChar
+                Else
+                    ' An end marker of Chr(0), set after connecting, switches to passing on whatever
+                    ' bytes are buffered.
+                    d = serialPort.ReadExisting
+                End If
 
-            If d.Length > 0 Then RaiseEvent DataReceived(port, d)
-        Catch
+                If d.Length > 0 Then RaiseEvent DataReceived(port, d)
+            Loop While serialPort.IsOpen AndAlso serialPort.BytesToRead > 0
+        Catch ex As Exception
+            RaiseEvent ErrorMessage(port, ex.Message)
         End Try
     End Sub
 
@@ -269,7 +273,7 @@ Public Class SerialConnection
     Private Sub SerialPort_ErrorReceived(ByVal sender As System.Object, _
                                          ByVal e As System.IO.Ports.SerialErrorReceivedEventArgs)
         Try
-            RaiseEvent ErrorMessage(port, e.ToString)
+            RaiseEvent ErrorMessage(port, e.EventType.ToString)
         Catch
         End Try
     End Sub
