@@ -233,9 +233,10 @@ Public Class FormPageSettings
         End If
         ' If both margins would be wider than the page, the margin just edited gives way. On an
         ' upright A4 page with a 200 mm right margin, a 20 mm left margin becomes 10 mm. Setting
-        ' the control runs this handler again.
+        ' the control runs this handler again. The page is not rechecked when it changes, so the
+        ' other margin alone may be wider than a smaller page: the edited one then becomes 0.
         If mL + mR > w Then
-            mL = w - mR
+            mL = Math.Max(w - mR, 0)
             NumMarginLeft.Value = CInt(Math.Round(mL / 3.937, 0))
         End If
 
@@ -253,7 +254,7 @@ Public Class FormPageSettings
             h = pageSizes(pageSizeIndex).Width
         End If
         If mL + mR > w Then
-            mR = w - mL
+            mR = Math.Max(w - mL, 0)
             NumMarginRight.Value = CInt(Math.Round(mR / 3.937, 0))
         End If
 
@@ -272,7 +273,7 @@ Public Class FormPageSettings
         End If
         ' Top and bottom are checked against the height, after the swap for landscape.
         If mT + mB > h Then
-            mT = h - mB
+            mT = Math.Max(h - mB, 0)
             NumMarginTop.Value = CInt(Math.Round(mT / 3.937, 0))
         End If
 
@@ -290,7 +291,7 @@ Public Class FormPageSettings
             h = pageSizes(pageSizeIndex).Width
         End If
         If mT + mB > h Then
-            mB = h - mT
+            mB = Math.Max(h - mT, 0)
             NumMarginBottom.Value = CInt(Math.Round(mB / 3.937, 0))
         End If
 

@@ -186,6 +186,10 @@ Public Class FormTransactions
     Private Sub BtnBack_MouseDown(sender As Object, e As EventArgs) Handles BtnBack.MouseDown
         StartAutoScroll(BTN_BACK)
     End Sub
+    Private Sub BtnBackNext_MouseUp(sender As Object, e As EventArgs) Handles BtnNext.MouseUp, BtnBack.MouseUp
+        ' A release off the button raises no Click, so the auto-scroll is stopped here too.
+        btnPressed = BTN_NONE
+    End Sub
     Private Sub StartAutoScroll(btn As Integer)
         btnPressed = btn
         Me.TimerBackNext.Start()
@@ -330,6 +334,7 @@ Public Class FormTransactions
         'The new location for this form is near the Label position.
         f.ShowDialog()
         dateStart = f.Calendar.SelectionStart
+        f.Dispose()
         ' The range is kept ordered by moving the end date forward when needed.
         If DateTime.Compare(dateEnd, dateStart) < 0 Then
             dateEnd = dateStart
@@ -345,6 +350,7 @@ Public Class FormTransactions
         'The new location for this form is near the Label position.
         f.ShowDialog()
         dateEnd = f.Calendar.SelectionStart
+        f.Dispose()
         ' The range is kept ordered by moving the start date back when needed.
         If DateTime.Compare(dateStart, dateEnd) > 0 Then
             dateStart = dateEnd
@@ -398,8 +404,9 @@ Public Class FormTransactions
         End If
     End Sub
     Private Sub SearchFiscal(text As String)
-        If IsNumeric(text) = True Then
-            Dim n As Integer = CType(Me.TxbSearch.Text, Integer)
+        ' Only a whole number that fits an Integer is searched; anything else leaves the position.
+        Dim n As Integer
+        If Integer.TryParse(text, n) Then
             ' This finds the first row with this Code in the filtered view. When there is no
             ' match, the position is unchanged.
             Dim index As Integer = Me.TransactionsBindingSource.Find("Code", n)
@@ -415,7 +422,7 @@ Public Class FormTransactions
         ' A Nothing serial compares equal to String.Empty in VB, so both Nothing and TXT_ALL add
         ' no S/N clause.
         If (currentSerialNumber <> String.Empty) And (currentSerialNumber <> TXT_ALL) Then
-            filter &= " AND ([S/N] LIKE '" & currentSerialNumber & "')"
+            filter &= " AND ([S/N] LIKE '" & currentSerialNumber.Replace("'", "''") & "')"
         End If
         ' Filter is only assigned when it differs, because each assignment refilters the view and
         ' raises ListChanged.

@@ -338,7 +338,7 @@ Public Class ReportManagement
 
             'Titolo della stampa
             lineHeight = fontReportBig.GetHeight(e.Graphics) * 2
-            myText = AbrString(titleReport, fontReportB, pageLeft, pageRight, e)
+            myText = AbrString(titleReport, fontReportBig, pageLeft, pageRight, e)
 
             e.Graphics.DrawString(myText, fontReportBig, System.Drawing.Brushes.Black, pageLeft, posY)
             ' The title takes twice the height of the 14-point font.
@@ -392,6 +392,7 @@ Public Class ReportManagement
             Dim contentCentro As Single
 
             'Stampa le righe del report
+            Dim firstRecord As Integer = recordCounter
             While (posY + lineHeight < pageBottom) And (recordCounter < numRow)
 
                 '\\ *** GESTIONE STAMPA RIGHE A PIU' LINEE **********************************************************************
@@ -438,10 +439,11 @@ Public Class ReportManagement
                 Next
 
                 'Verifica se il record trova spazio nella pagina corrente, altrimenti passa alla successiva
-                If Not (posY + lineHeight * maxLineUsed < pageBottom) Then
+                If Not (posY + lineHeight * maxLineUsed < pageBottom) AndAlso recordCounter > firstRecord Then
                     ' A row that does not fit is left for the next page. recordCounter is not
                     ' advanced, so the whole row, including all its lines, is printed first on the
-                    ' next page.
+                    ' next page. A row taller than a whole page is printed cut at the bottom, as the
+                    ' first row of its page, so that the job ends.
                     Exit While
                 End If
 
@@ -542,6 +544,10 @@ Public Class ReportManagement
                 ' unset ends the print job after this page.
                 e.HasMorePages = True
             End If
+
+            fontReport.Dispose()
+            fontReportB.Dispose()
+            fontReportBig.Dispose()
 
             '\\ ***************************************************************************************************************
 
@@ -779,10 +785,10 @@ Public Class ReportManagement
 
             '\\ *** Gestione del comando SQL per l'aggiornamento dei record
             ' Pulisce fields per gestione dei tipi
-            Dim strFieldClean As String = strFields.Replace("date", "").Replace("currency", "").Replace("float", "").Replace("char(255)", "").Replace(" ", "")
+            Dim strFieldClean As String = strFields.Replace("] char(255)", "]")
 
-            ' This removes the type words and the spaces from the field list so it can name the
-            ' INSERT columns. For example, "[Amount] char(255),[Code] char(255)" becomes
+            ' This removes the type from each field of the list so it can name the INSERT
+            ' columns. For example, "[Amount] char(255),[Code] char(255)" becomes
             ' "[Amount],[Code]".
             myCommand.CommandText = "INSERT INTO Foglio1 (" & strFieldClean & ") values (" & strValueRecord & ")"
             myCommand.ExecuteNonQuery()
@@ -806,9 +812,10 @@ Public Class ReportManagement
                             strRecord = strRecord & ","
                         End If
 
-                        ' Each value is wrapped in double quotes, and commas become periods, so a
-                        ' decimal like 1,5 is written as "1.5". No header row is written.
-                        strRecord = strRecord & Chr(34) & dataGridReport(j, i).FormattedValue.ToString.Replace(",", ".") & Chr(34)
+                        ' Each value is wrapped in double quotes, a double quote in it is doubled, and
+                        ' commas become periods, so a decimal like 1,5 is written as "1.5". No header
+                        ' row is written.
+                        strRecord = strRecord & Chr(34) & dataGridReport(j, i).FormattedValue.ToString.Replace(",", ".").Replace(Chr(34), Chr(34) & Chr(34)) & Chr(34)
                     End If
                 Next
 

@@ -28,7 +28,7 @@ Public Class FormTransactionsTests
 
     Private Shared ReadOnly Weighings As String() = {
         "1 01/12/2026 08:30 1250.5 120 A1", "2 02/12/2026 23:59 980 95.5 A1",
-        "3 03/12/2026 00:00 12 1 A1", "1 02/12/2026 10:00 500 50 B2"}
+        "3 03/12/2026 00:00 12 1 A1", "1 02/12/2026 10:00 500 50 B2", "4 02/12/2026 11:00 7 0 O'""1"}
 
     <Fact>
     Public Sub TheListShowsTheWeighingsOfTheDateRangeAndTheSerialNumber()
@@ -43,8 +43,10 @@ Public Class FormTransactionsTests
             Assert.Equal(#12/2/2026#.ToLongDateString, list.LblDateStart.Text)
 
             list.CmbSerialNumber.SelectedItem = "<tutti>"
-            Assert.Equal({"2 A1", "1 B2"}, Shown(list))
+            Assert.Equal({"2 A1", "1 B2", "4 O'""1"}, Shown(list))
             Assert.True(list.ColumnSerialNumber.Visible)
+            list.CmbSerialNumber.SelectedItem = "O'""1"
+            Assert.Equal({"4 O'""1"}, Shown(list))
         Finally
             CloseForms()
         End Try
@@ -89,6 +91,15 @@ Public Class FormTransactionsTests
             Dim later = Now.AddSeconds(1.5)
             WaitUntil(Function() Now > later, 5)
             Assert.Equal(held, list.TransactionsBindingSource.Position)
+
+            ' Released off the button, with no click, back stops too.
+            GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list.BtnBack, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+            WaitUntil(Function() list.TransactionsBindingSource.Position < held, 5)
+            GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list.BtnBack, {New MouseEventArgs(MouseButtons.Left, 1, -50, -50, 0)})
+            held = list.TransactionsBindingSource.Position
+            later = Now.AddSeconds(1.5)
+            WaitUntil(Function() Now > later, 5)
+            Assert.Equal(held, list.TransactionsBindingSource.Position)
         Finally
             CloseForms()
         End Try
@@ -102,6 +113,10 @@ Public Class FormTransactionsTests
             Assert.Equal("3 A1", $"{CType(list.TransactionsBindingSource.Current, DataRowView)("Code")} {CType(list.TransactionsBindingSource.Current, DataRowView)("S/N")}")
             Assert.True(list.PnlCancelIcon.Visible)
             list.TxbSearch.Text = "99"
+            Assert.Equal(3, CType(list.TransactionsBindingSource.Current, DataRowView)("Code"))
+            ' Neither a decimal nor a number past Integer's range is a fiscal number.
+            list.TxbSearch.Text = "1,5"
+            list.TxbSearch.Text = "99999999999"
             Assert.Equal(3, CType(list.TransactionsBindingSource.Current, DataRowView)("Code"))
         Finally
             CloseForms()
@@ -155,6 +170,10 @@ Public Class FormTransactionsTests
             Dim txt = Export(list, Path.Combine(folder, "pesate.txt"), 4)
             Assert.Equal({"000001;01/12/2026;1250,5;120 ;", "000002;02/12/2026;980   ;95,5;", "000003;03/12/2026;12    ;1   ;"}, File.ReadAllLines(txt))
             Assert.Equal(4, Global.Fiscal_Manager.My.MySettings.Default.ExportDataExtension)
+
+            ' With every serial the S/N is written too, its double quote doubled.
+            list.CmbSerialNumber.SelectedItem = "<tutti>"
+            Assert.Contains("""000004"",""02/12/2026"",""7"",""0"",""O'""""1""", File.ReadAllLines(Export(list, Path.Combine(folder, "tutte.csv"), 3)))
         Finally
             CloseForms()
             Directory.Delete(folder, True)
@@ -183,6 +202,21 @@ Public Class FormTransactionsTests
             End Sub, AddressOf list.BtnExport.PerformClick, Function() finished AndAlso Application.OpenForms.Count = 1, 30)
         Return file
     End Function
+
+    <Fact>
+    Public Sub AMarginGivesWayWhenTheOtherIsWiderThanASmallerPage()
+        Dim settings As New FormPageSettings
+        settings.Show()
+        Try
+            settings.CmbPageSize.SelectedIndex = 0
+            settings.NumMarginRight.Value = 400
+            settings.CmbPageSize.SelectedIndex = 4
+            settings.NumMarginLeft.Value = 30
+            Assert.Equal(0, settings.Margins.Left)
+        Finally
+            CloseForms()
+        End Try
+    End Sub
 
     <Fact>
     Public Sub TheAboutBoxShowsTheAssemblyInformation()
