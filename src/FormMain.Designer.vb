@@ -33,7 +33,7 @@ Partial Class FormMain
         Me.PnlBorder = New System.Windows.Forms.Panel()
         Me.PnlPercent = New System.Windows.Forms.Panel()
         Me.LblPercent = New System.Windows.Forms.Label()
-        Me.LblPercentBackgroung = New System.Windows.Forms.Label()
+        Me.LblPercentBackground = New System.Windows.Forms.Label()
         Me.LblCancel = New System.Windows.Forms.Label()
         Me.LblStatus = New System.Windows.Forms.Label()
         Me.PnlBackground = New System.Windows.Forms.Panel()
@@ -133,7 +133,7 @@ Partial Class FormMain
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.PnlBorder.BackColor = System.Drawing.Color.White
         Me.PnlBorder.Controls.Add(Me.PnlPercent)
-        Me.PnlBorder.Controls.Add(Me.LblPercentBackgroung)
+        Me.PnlBorder.Controls.Add(Me.LblPercentBackground)
         Me.PnlBorder.Location = New System.Drawing.Point(9, 7)
         Me.PnlBorder.Name = "PnlBorder"
         Me.PnlBorder.Padding = New System.Windows.Forms.Padding(1)
@@ -163,19 +163,19 @@ Partial Class FormMain
         Me.LblPercent.Text = "50% Completato..."
         Me.LblPercent.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'LblPercentBackgroung
+        'LblPercentBackground
         '
-        Me.LblPercentBackgroung.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.LblPercentBackground.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.LblPercentBackgroung.AutoEllipsis = True
-        Me.LblPercentBackgroung.ForeColor = System.Drawing.Color.FromArgb(CType(CType(44, Byte), Integer), CType(CType(44, Byte), Integer), CType(CType(44, Byte), Integer))
-        Me.LblPercentBackgroung.Location = New System.Drawing.Point(5, 2)
-        Me.LblPercentBackgroung.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
-        Me.LblPercentBackgroung.Name = "LblPercentBackgroung"
-        Me.LblPercentBackgroung.Size = New System.Drawing.Size(245, 20)
-        Me.LblPercentBackgroung.TabIndex = 1
-        Me.LblPercentBackgroung.Text = "50% Completato..."
-        Me.LblPercentBackgroung.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.LblPercentBackground.AutoEllipsis = True
+        Me.LblPercentBackground.ForeColor = System.Drawing.Color.FromArgb(CType(CType(44, Byte), Integer), CType(CType(44, Byte), Integer), CType(CType(44, Byte), Integer))
+        Me.LblPercentBackground.Location = New System.Drawing.Point(5, 2)
+        Me.LblPercentBackground.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.LblPercentBackground.Name = "LblPercentBackground"
+        Me.LblPercentBackground.Size = New System.Drawing.Size(245, 20)
+        Me.LblPercentBackground.TabIndex = 1
+        Me.LblPercentBackground.Text = "50% Completato..."
+        Me.LblPercentBackground.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'LblCancel
         '
@@ -283,7 +283,7 @@ Partial Class FormMain
     Friend WithEvents PnlBorder As Panel
     Friend WithEvents PnlPercent As Panel
     Friend WithEvents LblPercent As Label
-    Friend WithEvents LblPercentBackgroung As Label
+    Friend WithEvents LblPercentBackground As Label
     Friend WithEvents TimerApplication As System.Windows.Forms.Timer
     Friend WithEvents PnlSerialNumber As Panel
     Friend WithEvents BtnDownload As Button

@@ -200,7 +200,7 @@ Public Class FormMain
     End Sub
 
     Private Sub LblPercent_TextChanged(sender As Object, e As EventArgs) Handles LblPercent.TextChanged
-        LblPercentBackgroung.Text = LblPercent.Text
+        LblPercentBackground.Text = LblPercent.Text
     End Sub
 
     Private Sub UpdatePercentControls(value As Decimal)
@@ -246,10 +246,10 @@ Public Class FormMain
         If data.Length > DATALEN_SW Then maxFiscal = MAX_FISCAL_LA Else maxFiscal = MAX_FISCAL_SW
         If fiscalStart >= maxFiscal Then fiscalStart = 1
         Static nTotalTransaction As Integer
-        Static nLost As Integer
+        Static nProcessed As Integer
         Static nPrevious As Integer
         If nPrevious = 0 Then
-            nLost = 0
+            nProcessed = 0
             nPrevious = fiscalStart - 1
             If fiscalStart <= fiscalLast Then
                 nTotalTransaction = fiscalLast - fiscalStart + 1
@@ -262,7 +262,7 @@ Public Class FormMain
             Dim nFiscal As Integer = strNumber
             If nFiscal = nPrevious Then Exit Sub
             Dim nRowCounter As Integer
-            nLost += 1
+            nProcessed += 1
             For nRowCounter = nPrevious + 1 To nFiscal - 1
                 Dim newRow As DataRowView = TransactionsBindingSource.AddNew
                 Dim newLost As DataRowView = LostTransactionsBindingSource.AddNew
@@ -277,37 +277,37 @@ Public Class FormMain
                 ' does not commit the new rows: they are committed here.
                 newRow.EndEdit()
                 newLost.EndEdit()
-                nLost += 1
+                nProcessed += 1
             Next
             Dim timestamp As Date = Nothing
-            Dim dblNet As Decimal = Nothing
-            Dim dblTare As Decimal = Nothing
+            Dim net As Decimal = Nothing
+            Dim tare As Decimal = Nothing
             If data.Length > DATALEN_SW Then
                 If IsNumeric(data.Substring(8, 2)) And IsNumeric(data.Substring(11, 2)) And IsNumeric(data.Substring(14, 2)) And IsNumeric(data.Substring(16, 2)) And IsNumeric(data.Substring(19, 2)) Then
                     timestamp = New Date(CInt(data.Substring(14, 2)) + 2000, data.Substring(11, 2), data.Substring(8, 2), data.Substring(16, 2), data.Substring(19, 2), 0)
                 End If
                 strNumber = data.Substring(21, 7).Replace(".", currentSeparator).Replace(",", currentSeparator).Replace(" ", String.Empty)
-                If IsNumeric(strNumber) Then dblNet = strNumber
+                If IsNumeric(strNumber) Then net = strNumber
                 strNumber = data.Substring(28, 7).Replace(".", currentSeparator).Replace(",", currentSeparator).Replace(" ", String.Empty)
-                If IsNumeric(strNumber) Then dblTare = strNumber
+                If IsNumeric(strNumber) Then tare = strNumber
             Else
                 If IsNumeric(data.Substring(8, 2)) And IsNumeric(data.Substring(11, 2)) And IsNumeric(data.Substring(14, 2)) Then
                     timestamp = New Date(CInt(data.Substring(14, 2)) + 2000, data.Substring(11, 2), data.Substring(8, 2))
                 End If
                 strNumber = data.Substring(16, 7).Replace(".", currentSeparator).Replace(",", currentSeparator).Replace(" ", String.Empty)
-                If IsNumeric(strNumber) Then dblNet = strNumber
+                If IsNumeric(strNumber) Then net = strNumber
             End If
             Dim newDownload As DataRowView = TransactionsBindingSource.AddNew
             newDownload("Code") = nFiscal
             newDownload("DateTime") = timestamp
-            newDownload("Net") = dblNet
-            newDownload("Tare") = dblTare
+            newDownload("Net") = net
+            newDownload("Tare") = tare
             newDownload("S/N") = serialNumber
             Me.Validate()
             TransactionsBindingSource.EndEdit()
             newDownload.EndEdit()
             nPrevious = nFiscal
-            Dim completed As Decimal = 100 / nTotalTransaction * nLost
+            Dim completed As Decimal = 100 / nTotalTransaction * nProcessed
             UpdatePercentControls(completed)
         End If
     End Sub
@@ -322,27 +322,27 @@ Public Class FormMain
                 If CInt(lostTransaction("Code")) = nFiscal Then
                     Dim restoredTransaction As DataRowView = TransactionsBindingSource(lostTransaction("Index"))
                     Dim timestamp As Date = Nothing
-                    Dim dblNet As Decimal = Nothing
-                    Dim dblTare As Decimal = Nothing
+                    Dim net As Decimal = Nothing
+                    Dim tare As Decimal = Nothing
                     If data.Length > DATALEN_SW Then
                         If IsNumeric(data.Substring(8, 2)) And IsNumeric(data.Substring(11, 2)) And IsNumeric(data.Substring(14, 2)) And IsNumeric(data.Substring(16, 2)) And IsNumeric(data.Substring(19, 2)) Then
                             timestamp = New Date(CInt(data.Substring(14, 2)) + 2000, data.Substring(11, 2), data.Substring(8, 2), data.Substring(16, 2), data.Substring(19, 2), 0)
                         End If
                         strNumber = data.Substring(21, 7).Replace(".", currentSeparator).Replace(",", currentSeparator).Replace(" ", String.Empty)
-                        If IsNumeric(strNumber) Then dblNet = strNumber
+                        If IsNumeric(strNumber) Then net = strNumber
                         strNumber = data.Substring(28, 7).Replace(".", currentSeparator).Replace(",", currentSeparator).Replace(" ", String.Empty)
-                        If IsNumeric(strNumber) Then dblTare = strNumber
+                        If IsNumeric(strNumber) Then tare = strNumber
                     Else
                         If IsNumeric(data.Substring(8, 2)) And IsNumeric(data.Substring(11, 2)) And IsNumeric(data.Substring(14, 2)) Then
                             timestamp = New Date(CInt(data.Substring(14, 2)) + 2000, data.Substring(11, 2), data.Substring(8, 2))
                         End If
                         strNumber = data.Substring(16, 7).Replace(".", currentSeparator).Replace(",", currentSeparator).Replace(" ", String.Empty)
-                        If IsNumeric(strNumber) Then dblNet = strNumber
+                        If IsNumeric(strNumber) Then net = strNumber
                     End If
                     restoredTransaction("Code") = nFiscal
                     restoredTransaction("DateTime") = timestamp
-                    restoredTransaction("Net") = dblNet
-                    restoredTransaction("Tare") = dblTare
+                    restoredTransaction("Net") = net
+                    restoredTransaction("Tare") = tare
                     restoredTransaction("S/N") = serialNumber
                     LostTransactionsBindingSource.RemoveAt(0)
                     UpdateTransactions()
