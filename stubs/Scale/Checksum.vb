@@ -10,10 +10,10 @@ Public Module FrameChecksum
         For i = 1 To check.Length
             ctrl = ctrl Xor Asc(check.Chars(i - 1))
         Next
-        h = (ctrl And 15) + 48
-        If h > 57 Then h += 7
-        l = (ctrl And 240) / 16 + 48
+        l = (ctrl And 15) + 48
         If l > 57 Then l += 7
-        Return Chr(l) & Chr(h)
+        h = (ctrl And 240) / 16 + 48
+        If h > 57 Then h += 7
+        Return Chr(h) & Chr(l)
     End Function
 End Module
