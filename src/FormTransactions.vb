@@ -135,10 +135,10 @@ Public Class FormTransactions
         Next
         Me.Cursor = Cursors.Default
     End Sub
-    Private Sub SetSavedStatus(SetSavedStatus As Boolean)
+    Private Sub SetSavedStatus(status As Boolean)
         ' The status label is rewritten only when the state actually changes.
-        If saved <> SetSavedStatus Then
-            saved = SetSavedStatus
+        If saved <> status Then
+            saved = status
             If saved Then
                 LblStatus.Text = "Lista pesate aggiornata..."
             Else
@@ -252,7 +252,6 @@ Public Class FormTransactions
         If sender Is Me.BtnAdd Then
 
         Else
-            Dim btn As Object = sender
             ' Modify current device
         End If
     End Sub
@@ -285,8 +284,7 @@ Public Class FormTransactions
             End If
         End If
     End Sub
-    Private Sub DataGridDevices_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridTransactions.CellDoubleClick
-        Dim index As Integer = e.RowIndex
+    Private Sub DataGridTransactions_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridTransactions.CellDoubleClick
     End Sub
     Private Sub UpdateNavigatorControls()
         If Me.TransactionsBindingSource.Count > 0 Then
@@ -398,7 +396,7 @@ Public Class FormTransactions
         If ricerca.Replace(" ", String.Empty) <> String.Empty Then
             ' Show Cancel icon
             Me.PnlCancelIcon.Visible = True
-            SearchFiscal(Me.TxbSearch.Text.TrimStart(" "c).TrimEnd(Chr(32)))
+            SearchFiscal(Me.TxbSearch.Text.TrimStart(" "c).TrimEnd(" "c))
         Else
             Me.PnlCancelIcon.Visible = False
         End If
