@@ -98,21 +98,21 @@ Public Class ReportManagement
 
         '\\ *** Gestione Carta
         Dim indexPaper As Integer
-        Dim pagerWidth As Integer
-        Dim pagerHeight As Integer
+        Dim paperWidth As Integer
+        Dim paperHeight As Integer
         Dim PaperPrinting As System.Drawing.Printing.PaperSize
 
         'Recupera l'indice della carta impostata
         indexPaper = FrmPageSettings.SizeIndex
 
         'Dimensioni della carta
-        pagerWidth = FrmPageSettings.Sizes(indexPaper).Width
+        paperWidth = FrmPageSettings.Sizes(indexPaper).Width
         ' Sizes and KindList are read with the same SizeIndex, so the two lists must stay in the
         ' same order.
-        pagerHeight = FrmPageSettings.Sizes(indexPaper).Height
+        paperHeight = FrmPageSettings.Sizes(indexPaper).Height
 
         'Creo un nuovo oggetto PaperSize
-        PaperPrinting = New PaperSize(FrmPageSettings.KindList(indexPaper), pagerWidth, pagerHeight)
+        PaperPrinting = New PaperSize(FrmPageSettings.KindList(indexPaper), paperWidth, paperHeight)
 
         PaperPrinting.PaperName = FrmPageSettings.KindList(indexPaper)
 
@@ -173,19 +173,19 @@ Public Class ReportManagement
 
         '\\ *** Gestione Carta
         Dim indexPaper As Integer
-        Dim pagerWidth As Integer
-        Dim pagerHeight As Integer
+        Dim paperWidth As Integer
+        Dim paperHeight As Integer
         Dim PaperPrinting As System.Drawing.Printing.PaperSize
 
         'Recupera l'indice della carta impostata
         indexPaper = FrmPageSettings.SizeIndex
 
         'Dimensioni della carta
-        pagerWidth = FrmPageSettings.Sizes(indexPaper).Width
-        pagerHeight = FrmPageSettings.Sizes(indexPaper).Height
+        paperWidth = FrmPageSettings.Sizes(indexPaper).Width
+        paperHeight = FrmPageSettings.Sizes(indexPaper).Height
 
         'Creo un nuovo oggetto PaperSize
-        PaperPrinting = New PaperSize(FrmPageSettings.KindList(indexPaper), pagerWidth, pagerHeight)
+        PaperPrinting = New PaperSize(FrmPageSettings.KindList(indexPaper), paperWidth, paperHeight)
 
         PaperPrinting.PaperName = FrmPageSettings.KindList(indexPaper)
 
@@ -202,53 +202,53 @@ Public Class ReportManagement
         pageCounter = 0
 
         '\\ *** DIALOG ANTEPRIMA DI STAMPA
-        Dim openDialog As New PrintPreviewDialog
-        openDialog.StartPosition = FormStartPosition.CenterScreen
-        openDialog.ShowIcon = False
-        openDialog.PrintPreviewControl.Zoom = 1   'zoom predefinito al 100%
-        openDialog.PrintPreviewControl.StartPage = 0   'l'anteprima parte dalla prima pagina
+        Dim previewDialog As New PrintPreviewDialog
+        previewDialog.StartPosition = FormStartPosition.CenterScreen
+        previewDialog.ShowIcon = False
+        previewDialog.PrintPreviewControl.Zoom = 1   'zoom predefinito al 100%
+        previewDialog.PrintPreviewControl.StartPage = 0   'l'anteprima parte dalla prima pagina
 
         '\\ *** Assegna il documento all'anteprima
-        openDialog.PrintPreviewControl.Document = document
+        previewDialog.PrintPreviewControl.Document = document
 
         '\\ *** Imposta dimesioni massime finestra
-        Dim devices As System.Windows.Forms.Screen
-        Dim vFrom As Integer
-        Dim vTo As Integer
+        Dim display As System.Windows.Forms.Screen
+        Dim pageWidth As Integer
+        Dim pageHeight As Integer
 
         ' The preview window size is capped by the working area of the screen that shows FormMain,
         ' minus 50.
-        devices = System.Windows.Forms.Screen.FromControl(FormMain)
+        display = System.Windows.Forms.Screen.FromControl(FormMain)
 
         '\\ *** Set Width
         If document.DefaultPageSettings.Landscape = True Then
             ' In landscape the paper's height becomes the window width. For example, an 850 by
             ' 1100 page in portrait on a 1920 by 1040 working area gives a window 850 wide and 990
             ' tall.
-            vFrom = document.DefaultPageSettings.PaperSize.Height
-            vTo = document.DefaultPageSettings.PaperSize.Width
+            pageWidth = document.DefaultPageSettings.PaperSize.Height
+            pageHeight = document.DefaultPageSettings.PaperSize.Width
         Else
-            vFrom = document.DefaultPageSettings.PaperSize.Width
-            vTo = document.DefaultPageSettings.PaperSize.Height
+            pageWidth = document.DefaultPageSettings.PaperSize.Width
+            pageHeight = document.DefaultPageSettings.PaperSize.Height
         End If
 
-        If devices.WorkingArea.Width - 50 > vFrom Then
-            openDialog.Width = vFrom
+        If display.WorkingArea.Width - 50 > pageWidth Then
+            previewDialog.Width = pageWidth
         Else
-            openDialog.Width = devices.WorkingArea.Width - 50
+            previewDialog.Width = display.WorkingArea.Width - 50
         End If
 
         '\\ *** Set Height
-        If devices.WorkingArea.Height - 50 > vTo Then
-            openDialog.Height = vTo
+        If display.WorkingArea.Height - 50 > pageHeight Then
+            previewDialog.Height = pageHeight
         Else
-            openDialog.Height = devices.WorkingArea.Height - 50
+            previewDialog.Height = display.WorkingArea.Height - 50
         End If
 
         ' Mono's preview gives its print button (tag 0 of its ToolBar) no action and keeps its own
         ' controller on the document, so there the button prints here through the printer's
         ' controller; .NET's preview has a ToolStrip and prints by itself.
-        For Each bar As ToolBar In openDialog.Controls.OfType(Of ToolBar)()
+        For Each bar As ToolBar In previewDialog.Controls.OfType(Of ToolBar)()
             AddHandler bar.ButtonClick,
                 Sub(s, e)
                     If Not Equals(e.Button.Tag, 0) Then Exit Sub
@@ -260,7 +260,7 @@ Public Class ReportManagement
         Next
 
         Try
-            openDialog.ShowDialog()
+            previewDialog.ShowDialog()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -406,14 +406,14 @@ Public Class ReportManagement
                         Dim numLine As Integer = 1
 
                         ' The indexer takes the column first and the row second.
-                        Dim MyText1 As String = dataGridReport(i, recordCounter).FormattedValue.ToString
+                        Dim cellText As String = dataGridReport(i, recordCounter).FormattedValue.ToString
 
                         'Verifica se il contenuto inserito su più linee
-                        If MyText1.Contains(vbLf) = True Then
+                        If cellText.Contains(vbLf) = True Then
                             Dim listStr As New List(Of String)
 
                             'Carica array con contenuto diviso su più linee
-                            Dim arrayText As String() = MyText1.Split(vbLf)
+                            Dim arrayText As String() = cellText.Split(vbLf)
                             ' Splitting on LF and then trimming CR handles both LF and CRLF text,
                             ' so no stray CR ends up in the printed line.
                             For j = 0 To arrayText.Length - 1
@@ -455,17 +455,17 @@ Public Class ReportManagement
                 For i = 0 To numCol - 1
                     If ColumnEnabled(i) = True Then
 
-                        Dim MyText1 As String = dataGridReport(i, recordCounter).FormattedValue.ToString
+                        Dim cellText As String = dataGridReport(i, recordCounter).FormattedValue.ToString
 
                         'Verifica se il contenuto inserito su più linee
-                        If MyText1.Contains(vbLf) = True Then
+                        If cellText.Contains(vbLf) = True Then
                             ' j is the line offset within the cell. It grows only for drawn lines,
                             ' and each drawn line sits one lineHeight lower than the previous one.
                             Dim j = 0
                             Dim listStr As New List(Of String)
 
                             'Carica array con contenuto diviso su più linee
-                            Dim arrayText As String() = MyText1.Split(vbLf)
+                            Dim arrayText As String() = cellText.Split(vbLf)
                             For k = 0 To arrayText.Length - 1
                                 'Costruisce array con contenuto senza "Chr(10)" e "Chr(13)"
                                 Dim str As String = arrayText(k).Trim(Chr(13)).Trim(Chr(10))
@@ -490,7 +490,7 @@ Public Class ReportManagement
                             End If
                         Else
                             'Riga senza dati su più linee
-                            contentText = AbrString(MyText1, fontReport, posContentX, posContentX + listWidth(i), e)
+                            contentText = AbrString(cellText, fontReport, posContentX, posContentX + listWidth(i), e)
                             contentCentro = (e.Graphics.MeasureString(contentText, fontReport).Width) / 2
                             e.Graphics.DrawString(contentText, fontReport, System.Drawing.Brushes.Black, posContentX + listWidth(i) / 2 - contentCentro, posY + lineHeight / 6)
                         End If
@@ -643,26 +643,26 @@ Public Class ReportManagement
     '\\ *** Metodo che si occupa dell'esportazione del report
     Public Sub ExportToFile()
         'Definizione finestra di dialogo per l'esportazione dei dati
-        Dim openFileDialog As New SaveFileDialog
+        Dim saveDialog As New SaveFileDialog
 
-        openFileDialog.Title = "Esportazione Dati"
-        openFileDialog.Filter = "Cartella di lavoro Microsoft Excel (*.xls)|*.xls|Cartella di lavoro Microsoft Excel 2007 (*.xlsx)|*.xlsx|File CSV (*.csv)|*.csv|File di testo (*.txt)|*.txt"
-        openFileDialog.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
-        openFileDialog.FileName = CleanText(titleReport)
+        saveDialog.Title = "Esportazione Dati"
+        saveDialog.Filter = "Cartella di lavoro Microsoft Excel (*.xls)|*.xls|Cartella di lavoro Microsoft Excel 2007 (*.xlsx)|*.xlsx|File CSV (*.csv)|*.csv|File di testo (*.txt)|*.txt"
+        saveDialog.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
+        saveDialog.FileName = CleanText(titleReport)
         ' FilterIndex is 1-based and follows the order of the Filter entries. The saved value
         ' preselects the last format chosen.
-        openFileDialog.FilterIndex = My.Settings.ExportDataExtension
+        saveDialog.FilterIndex = My.Settings.ExportDataExtension
 
         '\\ *** Apre la dialog
-        If (openFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK) Then
+        If (saveDialog.ShowDialog() = Windows.Forms.DialogResult.OK) Then
             'Recupera il filtro selezionato dall'utente
-            My.Settings.ExportDataExtension = openFileDialog.FilterIndex
+            My.Settings.ExportDataExtension = saveDialog.FilterIndex
 
             'Esporta i dati
             Dim thExport As New Threading.Thread(AddressOf ExportData)
             ' The dialog returns at once. The export, its message boxes and the optional open of
             ' the file all run on this new thread, which receives the chosen path as an Object.
-            thExport.Start(openFileDialog.FileName)
+            thExport.Start(saveDialog.FileName)
         End If
 
     End Sub
@@ -802,7 +802,6 @@ Public Class ReportManagement
     Private Sub ExportToCsv(ByVal file As String)
         Using writer As New StreamWriter(file)
             For i = 0 To dataGridReport.RowCount - 1
-                Dim strContent As New List(Of String)
                 Dim strRecord As String = String.Empty
 
                 For j = 0 To dataGridReport.ColumnCount - 1
