@@ -300,7 +300,7 @@ Public Class DatabaseManagement
 #End Region
 
     Public Function SQLServerList() As String()
-        Dim databases As New List(Of String)()
+        Dim servers As New List(Of String)()
         Try
             Dim dataTable As DataTable = Sql.SqlDataSourceEnumerator.Instance.GetDataSources()
             For Each row As DataRow In dataTable.Rows
@@ -309,12 +309,12 @@ Public Class DatabaseManagement
 
                 ' Only named instances are returned. Rows with an empty InstanceName are skipped.
                 If instanceName <> String.Empty Then
-                    databases.Add(serverName & "\" & instanceName)
+                    servers.Add(serverName & "\" & instanceName)
                 End If
             Next
         Catch
         End Try
         ' If enumeration fails, an empty array is returned.
-        Return databases.ToArray()
+        Return servers.ToArray()
     End Function
 End Class

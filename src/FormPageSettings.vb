@@ -208,15 +208,15 @@ Public Class FormPageSettings
         ' The preset sizes are never changed. Writes from SetPageValues pass through here, and for
         ' the custom page they round-trip: 827 becomes 210 mm, then 827 again.
         If pageSizeIndex = PAGE_SIZE_INDEX.CUSTOM Then
-            Dim wCm As Integer = Math.Round(Convert.ToDouble(NumCustomWidth.Value) * 3.937, 0)
-            Dim hCm As Integer = Math.Round(Convert.ToDouble(NumCustomHeight.Value) * 3.937, 0)
+            Dim customWidth As Integer = Math.Round(Convert.ToDouble(NumCustomWidth.Value) * 3.937, 0)
+            Dim customHeight As Integer = Math.Round(Convert.ToDouble(NumCustomHeight.Value) * 3.937, 0)
             ' Swapped back so the custom size stays stored upright like the others.
             If pageLandscape Then
-                pageSizes(PAGE_SIZE_INDEX.CUSTOM).Width = hCm
-                pageSizes(PAGE_SIZE_INDEX.CUSTOM).Height = wCm
+                pageSizes(PAGE_SIZE_INDEX.CUSTOM).Width = customHeight
+                pageSizes(PAGE_SIZE_INDEX.CUSTOM).Height = customWidth
             Else
-                pageSizes(PAGE_SIZE_INDEX.CUSTOM).Width = wCm
-                pageSizes(PAGE_SIZE_INDEX.CUSTOM).Height = hCm
+                pageSizes(PAGE_SIZE_INDEX.CUSTOM).Width = customWidth
+                pageSizes(PAGE_SIZE_INDEX.CUSTOM).Height = customHeight
             End If
         End If
     End Sub
