@@ -3,13 +3,13 @@ Imports System.Text
 
 Partial Public Class ClassDraw
 
+    Private drawError As Boolean = False
+    Private errorText As StringBuilder
+
     ''' <summary>
     ''' WithEvents lets Handles clauses in this partial class attach to the document's events, and
     ''' assigning a new document to the field moves those handlers onto it.
     ''' </summary>
-    Private drawError As Boolean = False
-    Private errorText As StringBuilder
-
     Private WithEvents drawJob As PrintDocument
     Private drawGraphics As ClassDraw
     Private drawFontZoom As Single
